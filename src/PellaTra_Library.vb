@@ -108,7 +108,7 @@ Public Module PellaTra_Library
         Dim EucKr As Encoding = Encoding.GetEncoding(949)
         Dim UTF8 As Encoding = Encoding.UTF8
         Dim UniCode() As Byte = Encoding.Unicode.GetBytes(str)
-        Dim tmpByte() As Byte = New Byte((UniCode.Length \ 2)) {}
+        Dim tmpByte() As Byte = New Byte((UniCode.Length \ 2) - 1) {}
         Dim chLen As Integer
         Dim chRLen As Integer = 0
 

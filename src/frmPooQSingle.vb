@@ -153,6 +153,7 @@ Public Class frmPooQSingle
         Try
             If vlcForm Is Nothing Then
                 vlcForm = New Form4(PellaTra_Library.launchUrl, preroll)
+                AddHandler vlcForm.FormClosed, AddressOf ShutdownMediaPlayer
 
             End If
             ' The default output switches to the TV device before the player is shown.

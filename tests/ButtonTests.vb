@@ -1,0 +1,36 @@
+Public Class ButtonTests
+    Private Shared ReadOnly hostLog As String = Environment.GetEnvironmentVariable("HOST_LOG")
+
+    ' Whether a host-program stand-in has logged the line within 5 seconds.
+    Private Shared Function Logged(ByVal line As String) As Boolean
+        For i As Integer = 1 To 25
+            If IO.File.Exists(hostLog) AndAlso IO.File.ReadAllLines(hostLog).Contains(line) Then Return True
+            Threading.Thread.Sleep(200)
+        Next
+        Return False
+    End Function
+
+    <Fact>
+    Public Sub SpeakerAndVuMeterStartTheirPrograms()
+        IO.File.Delete(hostLog)
+        Dim bar As frmPooQSingle = Toolbar()
+        Click(bar, "picSpeaker")
+        Assert.True(Logged("control.exe mmsys.cpl"))
+        Click(bar, "PictureBox3")
+        Assert.True(Logged("sndvol.exe -f " & ((bar.Top + bar.Height) * 65536 + bar.Left + bar.Controls("picSpeaker").Left)))
+        bar.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PremiumOpensChromeWhereItIsRegistered()
+        IO.File.Delete(hostLog)
+        Const appPaths As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\chrome.exe"
+        Const page As String = "http://premium.vendor-vod.example/?ref=new_widget"
+        Dim bar As frmPooQSingle = Toolbar()
+        Registry.LocalMachine.CreateSubKey(appPaths).SetValue("", IO.Path.Combine(IO.Path.GetDirectoryName(hostLog), "bin", "chrome.exe"))
+        Click(bar, "Button1")
+        Assert.True(Logged("chrome.exe --app=" & page))
+        Registry.LocalMachine.DeleteSubKeyTree(appPaths)
+        bar.Close()
+    End Sub
+End Class
