@@ -36,12 +36,7 @@ Public Class CtvTests
         Play(Sub() Click(bar, "btnCTV"))
         Assert.Same(player, Players().Single())
 
-        ' Mono raises FormClosed once the window is gone, from the message loop.
         player.Close()
-        For i As Integer = 1 To 25
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Next
         Assert.Equal(Device(0), DefaultOutput())
         Play(Sub() Click(bar, "btnCTV"), Code("4321"))
         Assert.NotSame(player, Players().Single())
