@@ -11,9 +11,9 @@ if ! command -v mono >/dev/null || ! command -v Xvfb >/dev/null || ! command -v 
 fi
 locale -a | grep -qi '^ko_KR.euckr$' || localedef -i ko_KR -f EUC-KR ko_KR.EUC-KR
 
-# The native stand-ins: the device and window libraries, the launcher, and the host programs.
+# The native stand-ins: the device, window and shell libraries, the launcher, and the host programs.
 mkdir -p "$out/bin" /POOQ /windows/system32
-for lib in AudioDevice user32; do gcc -shared -fPIC -o "$out/lib$lib.so" "stubs/$lib.c"; done
+for lib in AudioDevice user32 shell; do gcc -shared -fPIC -o "$out/lib$lib.so" "stubs/$lib.c"; done
 gcc -o /POOQ/POOQLauncher.exe stubs/POOQLauncher.c
 for program in /windows/system32/control.exe /windows/system32/sndvol.exe "$out/bin/xdg-open" "$out/bin/chrome.exe"; do
     install -m 755 stubs/host-program "$program"
@@ -34,10 +34,13 @@ export LANG=ko_KR.EUC-KR LD_LIBRARY_PATH=$out PATH=$out/bin:$PATH MONO_REGISTRY_
 export HOST_LOG=$out/hosts.log http_proxy=http://127.0.0.1:$TVSERVICE_PORT
 
 if [ "$1" = test ]; then
-    DOTNET_CLI_UI_LANGUAGE=en dotnet test tests --no-build "${@:2}"
+    DOTNET_CLI_UI_LANGUAGE=en LD_PRELOAD=$out/libshell.so dotnet test tests --no-build "${@:2}"
 else
     chrome="$MONO_REGISTRY_PATH/LocalMachine/software/microsoft/windows/currentversion/app paths/chrome.exe"
-    mkdir -p "$chrome"
-    echo "<values><value name=\"\" type=\"string\">$out/bin/chrome.exe</value></values>" > "$chrome/values.xml"
-    mono src/bin/Debug/net48/PooQOnly.exe
+    rm -rf "$chrome"
+    if [ "${CHROME-yes}" ]; then
+        mkdir -p "$chrome"
+        echo "<values><value name=\"\" type=\"string\">$out/bin/chrome.exe</value></values>" > "$chrome/values.xml"
+    fi
+    LD_PRELOAD=$out/libshell.so mono src/bin/Debug/net48/PooQOnly.exe
 fi
