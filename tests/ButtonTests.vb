@@ -5,11 +5,7 @@ Public Class ButtonTests
 
     ' Whether a host-program stand-in has logged the line within 5 seconds.
     Private Shared Function Logged(ByVal line As String) As Boolean
-        For i As Integer = 1 To 25
-            If IO.File.Exists(hostLog) AndAlso IO.File.ReadAllLines(hostLog).Contains(line) Then Return True
-            Threading.Thread.Sleep(200)
-        Next
-        Return False
+        Return Eventually(Function() IO.File.Exists(hostLog) AndAlso IO.File.ReadAllLines(hostLog).Contains(line))
     End Function
 
     <Fact>

@@ -3,11 +3,7 @@
 Public Class StartTests
     ' Whether the launcher runs, once it has had up to 5 seconds to reach the expected state.
     Private Shared Function LauncherRuns(ByVal expected As Boolean) As Boolean
-        For i As Integer = 1 To 25
-            If (Process.GetProcessesByName("POOQLauncher").Length > 0) = expected Then Exit For
-            Threading.Thread.Sleep(200)
-        Next
-        Return Process.GetProcessesByName("POOQLauncher").Length > 0
+        Return Eventually(Function() (Process.GetProcessesByName("POOQLauncher").Length > 0) = expected) = expected
     End Function
 
     ' The blank placeholder icons differ in colour, which tells the installed set from the "1" set.

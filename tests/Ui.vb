@@ -101,4 +101,13 @@ Module Ui
         PellaTra_Library.GetAudioDeviceName(index, name)
         Return name.ToString
     End Function
+
+    ' Whether the condition holds within 5 seconds.
+    Function Eventually(ByVal condition As Func(Of Boolean)) As Boolean
+        For i As Integer = 1 To 25
+            If condition() Then Return True
+            Threading.Thread.Sleep(200)
+        Next
+        Return False
+    End Function
 End Module
