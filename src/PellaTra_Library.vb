@@ -142,20 +142,20 @@ Public Module PellaTra_Library
     End Function
 
     Public Function SaveSound(ByVal bMessage As Boolean, ByVal motel_code As String) As Boolean
-        Dim Url As String = "http://tvservice.example/API/php/API_1304.php?" & _
-                           "code=" & motel_code & "&sound1=" & deviceForTV & _
-                           "&sound2=" & deviceForPC & "&sound3=" & strAutoSound & "&mac=" & strMac_address
-
-        Dim Req As HttpWebRequest = HttpWebRequest.Create(Url)
-        Dim Resp As HttpWebResponse = Req.GetResponse()
-
-        Dim httpHeaders As New System.Collections.Generic.Dictionary(Of String, String)
-        For i As Integer = 0 To Resp.Headers.Count - 1
-            httpHeaders.Add(Resp.Headers.Keys(i), Resp.Headers(i))
-        Next
-
-        Resp.Close()
         Try
+            Dim Url As String = "http://tvservice.example/API/php/API_1304.php?" & _
+                               "code=" & motel_code & "&sound1=" & WebUtility.UrlEncode(deviceForTV) & _
+                               "&sound2=" & WebUtility.UrlEncode(deviceForPC) & "&sound3=" & strAutoSound & "&mac=" & strMac_address
+
+            Dim Req As HttpWebRequest = HttpWebRequest.Create(Url)
+            Dim Resp As HttpWebResponse = Req.GetResponse()
+
+            Dim httpHeaders As New System.Collections.Generic.Dictionary(Of String, String)
+            For i As Integer = 0 To Resp.Headers.Count - 1
+                httpHeaders.Add(Resp.Headers.Keys(i), Resp.Headers(i))
+            Next
+
+            Resp.Close()
             If httpHeaders.Item("result") = "@GOOD" Then
                 If bMessage = True Then
                     MsgBox("원격 저장 되었습니다!", , "예제TV 푹존")
@@ -180,29 +180,29 @@ SKIP:
     Public Function MotelUnregister() As Boolean
         strMac_address = GetReadableMacAddress(GetMacAddress())
 
-        Dim Req As HttpWebRequest = HttpWebRequest.Create("http://tvservice.example/API/php/API_1305.php")
-        Req.Method = "POST"
-
-        Dim postData As String
-
-        postData = "mac_address=" & strMac_address
-        Dim byteArray(postData.Length) As Byte
-        byteArray = Encoding.UTF8.GetBytes(postData)
-        Req.ContentType = "application/x-www-form-urlencoded"
-        Req.ContentLength = byteArray.Length
-
-        Dim dataStream As Stream = Req.GetRequestStream()
-        dataStream.Write(byteArray, 0, byteArray.Length)
-        dataStream.Close()
-
-        Dim Resp As HttpWebResponse = Req.GetResponse()
-
-        Dim httpHeaders As New System.Collections.Generic.Dictionary(Of String, String)
-        For i As Integer = 0 To Resp.Headers.Count - 1
-            httpHeaders.Add(Resp.Headers.Keys(i), Resp.Headers(i))
-        Next
-        Resp.Close()
         Try
+            Dim Req As HttpWebRequest = HttpWebRequest.Create("http://tvservice.example/API/php/API_1305.php")
+            Req.Method = "POST"
+
+            Dim postData As String
+
+            postData = "mac_address=" & strMac_address
+            Dim byteArray(postData.Length) As Byte
+            byteArray = Encoding.UTF8.GetBytes(postData)
+            Req.ContentType = "application/x-www-form-urlencoded"
+            Req.ContentLength = byteArray.Length
+
+            Using dataStream As Stream = Req.GetRequestStream()
+                dataStream.Write(byteArray, 0, byteArray.Length)
+            End Using
+
+            Dim Resp As HttpWebResponse = Req.GetResponse()
+
+            Dim httpHeaders As New System.Collections.Generic.Dictionary(Of String, String)
+            For i As Integer = 0 To Resp.Headers.Count - 1
+                httpHeaders.Add(Resp.Headers.Keys(i), Resp.Headers(i))
+            Next
+            Resp.Close()
             If httpHeaders.Item("result") = "@GOOD" Then
                 Return True
             Else
@@ -222,30 +222,30 @@ SKIP:
 
         strMac_address = GetReadableMacAddress(GetMacAddress())
 
-        Dim Req As HttpWebRequest = HttpWebRequest.Create("http://tvservice.example/API/php/API_1301.php")
-        Req.Method = "POST"
-
-        Dim postData As String
-
-        postData = "mac_address=" & strMac_address & "&motel_code=" & code & "&room_number=" & roomNumber & "&motel_key=" & motel_key
-        Dim byteArray(postData.Length) As Byte
-        byteArray = Encoding.UTF8.GetBytes(postData)
-        Req.ContentType = "application/x-www-form-urlencoded"
-        Req.ContentLength = byteArray.Length
-
-        Dim dataStream As Stream = Req.GetRequestStream()
-        dataStream.Write(byteArray, 0, byteArray.Length)
-        dataStream.Close()
-
-        Dim Resp As HttpWebResponse = Req.GetResponse()
-
-        Dim httpHeaders As New System.Collections.Generic.Dictionary(Of String, String)
-        For i As Integer = 0 To Resp.Headers.Count - 1
-            httpHeaders.Add(Resp.Headers.Keys(i), Resp.Headers(i))
-        Next
-        Resp.Close()
-
         Try
+            Dim Req As HttpWebRequest = HttpWebRequest.Create("http://tvservice.example/API/php/API_1301.php")
+            Req.Method = "POST"
+
+            Dim postData As String
+
+            postData = "mac_address=" & strMac_address & "&motel_code=" & code & "&room_number=" & roomNumber & "&motel_key=" & motel_key
+            Dim byteArray(postData.Length) As Byte
+            byteArray = Encoding.UTF8.GetBytes(postData)
+            Req.ContentType = "application/x-www-form-urlencoded"
+            Req.ContentLength = byteArray.Length
+
+            Using dataStream As Stream = Req.GetRequestStream()
+                dataStream.Write(byteArray, 0, byteArray.Length)
+            End Using
+
+            Dim Resp As HttpWebResponse = Req.GetResponse()
+
+            Dim httpHeaders As New System.Collections.Generic.Dictionary(Of String, String)
+            For i As Integer = 0 To Resp.Headers.Count - 1
+                httpHeaders.Add(Resp.Headers.Keys(i), Resp.Headers(i))
+            Next
+            Resp.Close()
+
             If httpHeaders.Item("result") = "Ret{Y}" Then
                 bCloseandRestart = True
                 Return True
@@ -283,32 +283,32 @@ SKIP:
 
         strMac_address = GetReadableMacAddress(GetMacAddress())
 
-        Dim Req As HttpWebRequest = HttpWebRequest.Create("http://tvservice.example/API/php/API_1302.php")
-        Req.Method = "POST"
-
-        Dim postData As String
-
-        postData = "mac_address=" & strMac_address
-        Dim byteArray(postData.Length) As Byte
-        byteArray = Encoding.UTF8.GetBytes(postData)
-        Req.ContentType = "application/x-www-form-urlencoded"
-        Req.ContentLength = byteArray.Length
-
-        Dim dataStream As Stream = Req.GetRequestStream()
-        dataStream.Write(byteArray, 0, byteArray.Length)
-        dataStream.Close()
-
-        Dim Resp As HttpWebResponse = Req.GetResponse()
-
-        Dim httpHeaders As New System.Collections.Generic.Dictionary(Of String, String)
-
-        For i As Integer = 0 To Resp.Headers.Count - 1
-            httpHeaders.Add(Resp.Headers.Keys(i), Resp.Headers(i))
-        Next
-
-        Resp.Close()
-
         Try
+            Dim Req As HttpWebRequest = HttpWebRequest.Create("http://tvservice.example/API/php/API_1302.php")
+            Req.Method = "POST"
+
+            Dim postData As String
+
+            postData = "mac_address=" & strMac_address
+            Dim byteArray(postData.Length) As Byte
+            byteArray = Encoding.UTF8.GetBytes(postData)
+            Req.ContentType = "application/x-www-form-urlencoded"
+            Req.ContentLength = byteArray.Length
+
+            Using dataStream As Stream = Req.GetRequestStream()
+                dataStream.Write(byteArray, 0, byteArray.Length)
+            End Using
+
+            Dim Resp As HttpWebResponse = Req.GetResponse()
+
+            Dim httpHeaders As New System.Collections.Generic.Dictionary(Of String, String)
+
+            For i As Integer = 0 To Resp.Headers.Count - 1
+                httpHeaders.Add(Resp.Headers.Keys(i), Resp.Headers(i))
+            Next
+
+            Resp.Close()
+
             bRegister = IIf(httpHeaders.Item("Register") = "OK", True, False)
 
             bInstalled = IIf(httpHeaders.Item("confirm") = "M", False, True)

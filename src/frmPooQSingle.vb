@@ -50,6 +50,7 @@ Public Class frmPooQSingle
             ' If the App Paths key is missing, key is Nothing, the call throws, and the empty
             ' string is returned.
             regval = key.GetValue("").ToString
+            key.Close()
         Catch ex As Exception
             regval = ""
         End Try
@@ -132,25 +133,25 @@ Public Class frmPooQSingle
         Dim dic As New Dictionary(Of String, String)
         Dim i As Integer
         Dim preroll As String
-        request = Net.HttpWebRequest.Create("http://api.vendor-tv.example/API/php/API_1303.php?code=" + PellaTra_Library.strMotel_Code + "&app=7")
-        response = request.GetResponse()
-
-        For i = 0 To response.Headers.Count - 1
-            dic.Add(response.Headers.Keys(i), response.Headers(i))
-        Next
-        response.Close()
-        ' Both headers must be present. A missing one throws KeyNotFoundException here, before the
-        ' Try, and no player is created.
-        PellaTra_Library.launchUrl = dic("auth")
-        preroll = dic("preroll")
-
-        ' Only one player form exists at a time. The old one is disposed before a new one is
-        ' built.
-        If Not vlcForm Is Nothing Then
-            vlcForm.Dispose()
-            vlcForm = Nothing
-        End If
         Try
+            request = Net.HttpWebRequest.Create("http://api.vendor-tv.example/API/php/API_1303.php?code=" + PellaTra_Library.strMotel_Code + "&app=7")
+            response = request.GetResponse()
+
+            For i = 0 To response.Headers.Count - 1
+                dic.Add(response.Headers.Keys(i), response.Headers(i))
+            Next
+            response.Close()
+            ' Both headers must be present. A missing one throws KeyNotFoundException here, and no
+            ' player is created.
+            PellaTra_Library.launchUrl = dic("auth")
+            preroll = dic("preroll")
+
+            ' Only one player form exists at a time. The old one is disposed before a new one is
+            ' built.
+            If Not vlcForm Is Nothing Then
+                vlcForm.Dispose()
+                vlcForm = Nothing
+            End If
             If vlcForm Is Nothing Then
                 vlcForm = New Form4(PellaTra_Library.launchUrl, preroll)
                 AddHandler vlcForm.FormClosed, AddressOf ShutdownMediaPlayer
@@ -167,8 +168,11 @@ Public Class frmPooQSingle
             PellaTra_Library.bVlcRunning = True
             vlcForm.Show()
         Catch ex As Exception
-
-
+            ' After a failed request or player, a switch to the TV output is undone and the flag cleared.
+            If PellaTra_Library.bVlcRunning Then
+                ShutdownMediaPlayer()
+            End If
+            MsgBox("CTV 성인방송을 시작하지 못했습니다. 문제가 계속되면 1588-0000으로 문의 바랍니다.", , "CTV 성인방송")
         End Try
 
     End Sub

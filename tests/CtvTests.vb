@@ -54,4 +54,26 @@ Public Class CtvTests
         player.Close()
         bar.Close()
     End Sub
+
+    ' With the service out of reach, CTV says so and starts nothing, and no call to the service
+    ' throws, which would end the toolbar.
+    <Fact>
+    Public Sub UnreachableServiceFailsEachCallWithoutEndingTheToolbar()
+        Dim bar As frmPooQSingle = CtvToolbar("1002", "YES")
+        Dim proxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
+        Try
+            Play(Sub() Click(bar, "btnCTV"), Ok())
+            PellaTra_Library.ReadConfirmStatus()
+            Assert.False(PellaTra_Library.SaveSound(False, "1002"))
+            Assert.False(PellaTra_Library.MotelRegister("1002", "301", "KEY-1002"))
+            Assert.False(PellaTra_Library.MotelUnregister())
+        Finally
+            Net.WebRequest.DefaultWebProxy = proxy
+        End Try
+        Assert.StartsWith("CTV 성인방송을 시작하지 못했습니다.", Messages.Single())
+        Assert.Empty(Players())
+        Assert.False(PellaTra_Library.bVlcRunning)
+        bar.Close()
+    End Sub
 End Class
