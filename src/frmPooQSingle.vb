@@ -59,7 +59,7 @@ Public Class frmPooQSingle
     End Function
 
 
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPooQSingle_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim psi As New ProcessStartInfo("c:\POOQ\POOQLauncher.exe")
         PooQ_Process = Process.Start(psi)
         SetParent(PooQ_Process.MainWindowHandle, Me.Handle)
@@ -107,7 +107,7 @@ Public Class frmPooQSingle
     Private Sub TrackBar1_Scroll_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub PictureBox3_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles picSpeaker.MouseHover
+    Private Sub picSpeaker_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles picSpeaker.MouseHover
         ToolTipforSpeaker.Show("소리가 안들릴때 출력장치 변경 ", picSpeaker)
     End Sub
     Sub IE(ByVal dUrl As String)
@@ -249,8 +249,8 @@ Public Class frmPooQSingle
         ' goes in the high 16 bits and the x value (the speaker icon's left) in the low 16 bits.
         ' With Top 306, Height 61, Left 1500 and picSpeaker.Left 152, that is 367 * 65536 + 1652 =
         ' 24053364.
-        Dim w As Int64 = (Me.Top + Me.Height) * 65536 + (Me.Left + Me.picSpeaker.Left)
-        Dim psi As New ProcessStartInfo("c:\windows\system32\sndvol.exe", " -f " + w.ToString)
+        Dim anchor As Int64 = (Me.Top + Me.Height) * 65536 + (Me.Left + Me.picSpeaker.Left)
+        Dim psi As New ProcessStartInfo("c:\windows\system32\sndvol.exe", " -f " + anchor.ToString)
         Dim pr As Process = Process.Start(psi)
     End Sub
 
@@ -270,7 +270,7 @@ Public Class frmPooQSingle
     End Sub
 
 
-    Private Sub PictureBox3_MouseHover_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox3.MouseHover
+    Private Sub PictureBox3_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox3.MouseHover
         ToolTipforSpeaker.Show("소리 크기 조정 ", PictureBox3)
 
     End Sub
@@ -290,8 +290,8 @@ Public Class frmPooQSingle
         If chromePath = "" Then
             Process.Start(adultUrl)
         Else
-            Dim psi2 As New ProcessStartInfo(chromePath, "--app=" + adultUrl)
-            Dim pr As Process = Process.Start(psi2)
+            Dim psi As New ProcessStartInfo(chromePath, "--app=" + adultUrl)
+            Dim pr As Process = Process.Start(psi)
         End If
     End Sub
 
