@@ -71,11 +71,7 @@ Public Module PellaTra_Library
     Declare Function SetWindowPos Lib "user32" (ByVal hwnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Boolean
 
     Function SetWindowBottom(ByVal Hwnd As Long) As Boolean
-        Dim bReturn As Boolean
-
-        bReturn = SetWindowPos(Hwnd, HWND_BOTTOM, 0, 0, 0, 0, SWP_ALL)
-
-        SetWindowBottom = bReturn
+        Return SetWindowPos(Hwnd, HWND_BOTTOM, 0, 0, 0, 0, SWP_ALL)
     End Function
 
     Public Function GetMacAddress() As String
@@ -113,7 +109,6 @@ Public Module PellaTra_Library
         Dim chRLen As Integer = 0
 
         Dim byteConv() As Byte
-        Dim strKr As String
 
         For chLen = 0 To UniCode.Length - 1
             If UniCode(chLen) <> 0 Then
@@ -123,9 +118,7 @@ Public Module PellaTra_Library
         Next
 
         byteConv = Encoding.Convert(UTF8, EucKr, tmpByte)
-        strKr = Encoding.Default.GetString(byteConv)
-
-        Return strKr
+        Return Encoding.Default.GetString(byteConv)
 
     End Function
 
@@ -135,9 +128,7 @@ Public Module PellaTra_Library
         Dim euckrBytes() As Byte = Encoding.Convert(Encoding.UTF8, Encoding.GetEncoding("euc-kr"), utfBytes)
         Dim returnBytes() As Byte = Encoding.Convert(Encoding.GetEncoding("euc-kr"), Encoding.UTF8, euckrBytes)
         Dim chars() As Char = Encoding.UTF8.GetChars(returnBytes)
-
-        Dim retstr As String = New String(chars)
-        Return retstr
+        Return New String(chars)
 
     End Function
 
@@ -187,8 +178,7 @@ SKIP:
             Dim postData As String
 
             postData = "mac_address=" & strMac_address
-            Dim byteArray(postData.Length) As Byte
-            byteArray = Encoding.UTF8.GetBytes(postData)
+            Dim byteArray As Byte() = Encoding.UTF8.GetBytes(postData)
             Req.ContentType = "application/x-www-form-urlencoded"
             Req.ContentLength = byteArray.Length
 
@@ -229,8 +219,7 @@ SKIP:
             Dim postData As String
 
             postData = "mac_address=" & strMac_address & "&motel_code=" & code & "&room_number=" & roomNumber & "&motel_key=" & motel_key
-            Dim byteArray(postData.Length) As Byte
-            byteArray = Encoding.UTF8.GetBytes(postData)
+            Dim byteArray As Byte() = Encoding.UTF8.GetBytes(postData)
             Req.ContentType = "application/x-www-form-urlencoded"
             Req.ContentLength = byteArray.Length
 
@@ -290,8 +279,7 @@ SKIP:
             Dim postData As String
 
             postData = "mac_address=" & strMac_address
-            Dim byteArray(postData.Length) As Byte
-            byteArray = Encoding.UTF8.GetBytes(postData)
+            Dim byteArray As Byte() = Encoding.UTF8.GetBytes(postData)
             Req.ContentType = "application/x-www-form-urlencoded"
             Req.ContentLength = byteArray.Length
 

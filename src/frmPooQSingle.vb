@@ -19,14 +19,11 @@ Public Class frmPooQSingle
     Dim bDockedFinished As Boolean = False
     Private Sub dockUnderPooQLauncher()
         Dim w As Integer = Screen.PrimaryScreen.WorkingArea.Width
-        Dim h As Integer = Screen.PrimaryScreen.WorkingArea.Height
-        Dim sz As Size = Screen.PrimaryScreen.WorkingArea.Size
 
         ' Border is measured before FormBorderStyle becomes None. With no border it is 0, so the
         ' form sits flush against the right edge of the working area. With w 1920 and Width 420,
         ' Left is 1500.
         Dim border As Integer = (Me.Width - Me.ClientSize.Width) / 2
-        Dim Caption As Integer = Me.Height - Me.ClientSize.Height - 2 * border
 
         Me.Width = 420
         Me.Top = 306
@@ -38,7 +35,7 @@ Public Class frmPooQSingle
 
         Me.btnCTV.Width = 70
 
-        Dim ret As Boolean = PellaTra_Library.SetWindowBottom(Me.Handle)
+        PellaTra_Library.SetWindowBottom(Me.Handle)
         ' Set last, so LocationChanged ignores the moves made above and only reacts to later ones.
         bDockedFinished = True
     End Sub
@@ -64,7 +61,7 @@ Public Class frmPooQSingle
         PooQ_Process = Process.Start(psi)
         SetParent(PooQ_Process.MainWindowHandle, Me.Handle)
         dockUnderPooQLauncher()
-        Dim vol As Integer = PellaTra_Library.GetAudioVolume()
+        PellaTra_Library.GetAudioVolume()
         PellaTra_Library.ReadConfirmStatus()
         ' When not installed, the "1" icon set is used and CTV stays hidden whatever bAdultCheck
         ' says.
@@ -101,7 +98,7 @@ Public Class frmPooQSingle
 
     Private Sub TrackBar1_ChangeUICues(ByVal sender As System.Object, ByVal e As System.Windows.Forms.UICuesEventArgs)
         Dim vol As Integer = PellaTra_Library.GetAudioVolume()
-        Dim ok As Boolean = PellaTra_Library.SetAudioVolume(vol)
+        PellaTra_Library.SetAudioVolume(vol)
     End Sub
 
     Private Sub TrackBar1_Scroll_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -124,8 +121,7 @@ Public Class frmPooQSingle
 
     Private Sub picSpeaker_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picSpeaker.Click
         Dim psi As New ProcessStartInfo("c:\windows\system32\control.exe", "mmsys.cpl")
-        Dim pr As Process
-        pr = Process.Start(psi)
+        Process.Start(psi)
     End Sub
     Private Sub LaunchMediaPlayer()
         Dim request As Net.HttpWebRequest
@@ -162,7 +158,7 @@ Public Class frmPooQSingle
             If PellaTra_Library.bAutoSetSound Then
                 Dim name As New StringBuilder(200)
                 name.Append(PellaTra_Library.deviceForTV)
-                Dim ok As Integer = PellaTra_Library.SetDefaultAudioByName(name)
+                PellaTra_Library.SetDefaultAudioByName(name)
             End If
             ' Set before Show. btnCTV_Click returns early while this is True.
             PellaTra_Library.bVlcRunning = True
@@ -182,7 +178,7 @@ Public Class frmPooQSingle
         If PellaTra_Library.bAutoSetSound Then
             Dim name As New StringBuilder(200)
             name.Append(PellaTra_Library.deviceForPC)
-            Dim ok As Integer = PellaTra_Library.SetDefaultAudioByName(name)
+            PellaTra_Library.SetDefaultAudioByName(name)
         End If
 
     End Sub
@@ -205,9 +201,7 @@ Public Class frmPooQSingle
 
     Private Sub frmPooQSingle_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Passes the launcher's process name so it ends together with the toolbar.
-        Dim shutdownval As String = "POOQLauncher"
-
-        PellaTra_Library.killProcess(shutdownval)
+        PellaTra_Library.killProcess("POOQLauncher")
     End Sub
 
     Private Sub frmPooQSingle_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
@@ -251,7 +245,7 @@ Public Class frmPooQSingle
         ' 24053364.
         Dim anchor As Int64 = (Me.Top + Me.Height) * 65536 + (Me.Left + Me.picSpeaker.Left)
         Dim psi As New ProcessStartInfo("c:\windows\system32\sndvol.exe", " -f " + anchor.ToString)
-        Dim pr As Process = Process.Start(psi)
+        Process.Start(psi)
     End Sub
 
 
@@ -291,7 +285,7 @@ Public Class frmPooQSingle
             Process.Start(adultUrl)
         Else
             Dim psi As New ProcessStartInfo(chromePath, "--app=" + adultUrl)
-            Dim pr As Process = Process.Start(psi)
+            Process.Start(psi)
         End If
     End Sub
 
