@@ -160,11 +160,7 @@ Public Module PellaTra_Library
             End If
 
         Catch ex As Exception
-            GoTo SKIP
         End Try
-
-SKIP:
-
 
     End Function
 
@@ -202,9 +198,7 @@ SKIP:
             End If
 
         Catch ex As Exception
-            GoTo SKIP
         End Try
-SKIP:
 
     End Function
 
@@ -246,9 +240,7 @@ SKIP:
                 Return False
             End If
         Catch ex As Exception
-            GoTo SKIP
         End Try
-SKIP:
 
     End Function
 
@@ -335,10 +327,7 @@ SKIP:
             strIP_address = httpHeaders.Item("wanipo")
 
         Catch ex As Exception
-            GoTo SKIP
         End Try
-
-SKIP:
     End Sub
 
     'KillProcess for a process name
